@@ -1,0 +1,234 @@
+using System;
+using System.Drawing;
+using System.IO;
+using System.IO.Compression;
+using System.Windows.Forms;
+
+namespace PictureBox
+{
+    public partial class MainForm : Form
+    {
+        private string PictureLocate = string.Empty;
+        /// <summary>
+        /// Relative paths resolve against the current working directory, not the executable folder.
+        /// </summary>
+        private string PictureBase = "../Pictures";
+        private string temp = "../temp";
+        public static string ImageFormPath = string.Empty;
+        
+        public MainForm()
+        {
+            InitializeComponent();
+        }
+
+        private void GetFileButton_Click(object sender, EventArgs e)
+        {
+            if(OpenPictureDialog.ShowDialog() == DialogResult.OK)
+            {
+                PictureLocate = OpenPictureDialog.FileName;
+                PathTextBox.Text = PictureLocate;
+            }
+        }
+
+        private void LoadButton_Click(object sender, EventArgs e)
+        {
+            try
+            {
+                string FileName = Path.GetFileName(PictureLocate);
+                // File.Copy without overwrite throws IOException when the name already exists,
+                // shown as a duplicate; an empty PictureLocate throws ArgumentException, shown as
+                // no image chosen.
+                File.Copy(PictureLocate, PictureBase + "/" + FileName);
+                MessageBox.Show("불러오기에 성공하였습니다!");
+                GetFileList();
+            }
+            catch (FileNotFoundException error)
+            {
+                MessageBox.Show("불러오기에 실패하였습니다.");
+                Log_Write(error.Message);
+            }
+            catch (ArgumentException)
+            {
+                MessageBox.Show("이미지가 선택되지 않았습니다.");
+            }
+            catch (IOException)
+            {
+                MessageBox.Show("파일이 중복됩니다.");
+            }
+            catch (Exception error)
+            {
+                MessageBox.Show("알수 없는 오류입니다.");
+                Log_Write(error.Message);
+            }
+        }
+
+        private void DeleteButton_Click(object sender, EventArgs e)
+        {
+            if(PictureListBox.SelectedIndex >= 0)
+            {
+                if(MessageBox.Show("정말로 삭제하시겠습니까?", "삭제?", MessageBoxButtons.YesNo) == DialogResult.Yes)
+                {
+                    string Select = PictureListBox.SelectedItem.ToString();
+                    int SelectIndex = PictureListBox.SelectedIndex;
+                    // Clearing the selection and image, then running GCRun, lets the file handle
+                    // held by Image.FromFile be released so File.Delete can remove the file.
+                    PictureListBox.SelectedItem = null;
+                    this.PictureBox.Image = null;
+                    GCRun();
+                    File.Delete(PictureBase + "/" + Select);
+                    PictureListBox.Items.RemoveAt(SelectIndex);
+                }
+            }
+        }
+
+        private void FullScrennBox_Click(object sender, EventArgs e)
+        {
+            if (PictureListBox.SelectedIndex < 0)
+            {
+                MessageBox.Show("선택된 이미지가 없습니다.");
+            }
+            else
+            {
+                // Passed through a static field because ImageForm is created without arguments.
+                ImageFormPath = string.Format("{0}/{1}", PictureBase, PictureListBox.SelectedItem);
+
+                Form form = new ImageForm();
+                form.ShowDialog();
+            }
+        }
+
+        private void LockLoadButton_Click(object sender, EventArgs e)
+        {
+            if(OpenBoxDialog.ShowDialog() == DialogResult.OK)
+            {
+                // The archive is Base64 text; it is decoded back to zip bytes in place, so the
+                // chosen file stays raw zip until re-encoded below or on the decline path.
+                File.WriteAllBytes(OpenBoxDialog.FileName, Convert.FromBase64String(File.ReadAllText(OpenBoxDialog.FileName)));
+
+                try
+                {
+                    ZipFile.ExtractToDirectory(OpenBoxDialog.FileName, PictureBase);
+                }
+                catch (IOException)
+                {
+                    if (MessageBox.Show("이미 파일이 있습니다 덮어씌우시겠습니까?","",MessageBoxButtons.YesNo) == DialogResult.Yes)
+                    {
+                        DirectoryInfo DI = new DirectoryInfo(temp);
+                        DI.Create();
+                        DI.Attributes |= FileAttributes.Hidden;
+
+                        // The folder was just created, so this always deletes it; extraction then
+                        // recreates it without the hidden attribute set above.
+                        if (Directory.Exists(temp))
+                        {
+                            Directory.Delete(temp, true);
+                        }
+                        ZipFile.ExtractToDirectory(OpenBoxDialog.FileName, temp);
+
+                        // Only top-level files are copied with overwrite; entries in subfolders of
+                        // the archive are not copied into the collection.
+                        foreach (string FileName in Directory.GetFiles(temp))
+                        {
+                            File.Copy(FileName, Path.Combine(PictureBase, Path.GetFileName(FileName)),true);
+                        }
+                        Directory.Delete(temp, true);
+                        GetFileList();
+                    }
+                    else
+                    {
+                        // Declining the overwrite re-encodes the file to Base64, restoring the
+                        // archive to how it was opened.
+                        File.WriteAllText(OpenBoxDialog.FileName, Convert.ToBase64String(File.ReadAllBytes(OpenBoxDialog.FileName)));
+                        MessageBox.Show("파일 로딩에 실패하였습니다.");
+                    }
+                }
+            }
+            
+        }
+
+        private void LockSaveButton_Click(object sender, EventArgs e)
+        {
+            if(Directory.GetFileSystemEntries(PictureBase).Length == 0)
+            {
+                MessageBox.Show("이런! 사진이 없군요!");
+            }
+            else
+            {
+                if (SaveBoxDialog.ShowDialog() == DialogResult.OK)
+                {
+                    try
+                    {
+                        ZipFile.CreateFromDirectory(PictureBase, SaveBoxDialog.FileName);
+                    }
+                    catch (IOException)
+                    {
+                        // CreateFromDirectory will not overwrite, so an existing target is removed
+                        // and the zip is built again.
+                        File.Delete(SaveBoxDialog.FileName);
+                        ZipFile.CreateFromDirectory(PictureBase, SaveBoxDialog.FileName);
+                    }
+                    finally
+                    {
+                        // Runs even when both zip attempts throw, turning whatever file is at that
+                        // path into Base64 text; the saved archive is Base64 of zip bytes, which
+                        // the load handler reverses.
+                        File.WriteAllText(SaveBoxDialog.FileName, Convert.ToBase64String(File.ReadAllBytes(SaveBoxDialog.FileName)));
+                    }
+                    
+                }
+            }
+            
+        }
+
+        private void MainForm_Load(object sender, EventArgs e)
+        {
+            if(!Directory.Exists(PictureBase))
+            {
+                Directory.CreateDirectory(PictureBase);
+            }
+            GetFileList();
+        }
+
+        private void MainForm_FormClosing(object sender, FormClosingEventArgs e)
+        {
+            if (Directory.Exists(temp))
+            {
+                Directory.Delete(temp, true);
+            }
+        }
+
+        private void PictureBoxList_Changed(object sender, EventArgs e)
+        {
+            if (PictureListBox.SelectedItem == null) return;
+            string Select = PictureListBox.SelectedItem.ToString();
+            // Image.FromFile keeps the file open while the image lives, which is why deletion
+            // first releases the displayed image.
+            this.PictureBox.Image = Image.FromFile(PictureBase + "/" + Select);
+        }
+
+        public void GetFileList()
+        {
+            PictureListBox.Items.Clear();
+            // The list holds file names only, although all subdirectories are searched; other
+            // handlers rebuild paths as PictureBase plus name, so files in subfolders are looked
+            // up at the wrong path.
+            foreach (string FileName in Directory.GetFiles(PictureBase, "*.*", SearchOption.AllDirectories))
+            {
+                PictureListBox.Items.Add(Path.GetFileName(FileName));
+            }
+        }
+
+        public void Log_Write(string ExceptionMessage)
+        {
+            DateTime Now = DateTime.Now;
+            // Entries carry no trailing newline, so consecutive entries run together in Log.txt.
+            File.AppendAllText("Log.txt", string.Format("RunTime Error\nDate : {0}\nError : {1}", Now, ExceptionMessage));
+        }
+
+        public void GCRun()
+        {
+            GC.Collect();
+            GC.WaitForPendingFinalizers();
+        }
+    }
+}
