@@ -10,7 +10,7 @@ Public Class Form1
         ' Form2 builds its file path from curdir, so this must run before the code window opens.
         curdir = My.Application.Info.DirectoryPath
         Me.Location = New Point(0, 0)
-        PictureBox1.Image = Image.FromFile(curdir & "\b60.jpg")
+        PictureBox1.Image = Image.FromFile(curdir & "/b60.jpg")
 
         wahl = 0
     End Sub
@@ -21,7 +21,7 @@ Public Class Form1
     ''' </summary>
     Private Sub option1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles option1.CheckedChanged
         PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
-        PictureBox1.Image = Image.FromFile(curdir & "\b60.jpg")
+        PictureBox1.Image = Image.FromFile(curdir & "/b60.jpg")
         Text1.Text = "StrechImage"
         wahl = 1
     End Sub
@@ -29,7 +29,7 @@ Public Class Form1
     Private Sub option2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles option2.CheckedChanged
 
         PictureBox1.SizeMode = PictureBoxSizeMode.AutoSize
-        PictureBox1.Image = Image.FromFile(curdir & "\b60.jpg")
+        PictureBox1.Image = Image.FromFile(curdir & "/b60.jpg")
         Text1.Text = "AutoSize"
         Refresh()
 
@@ -38,7 +38,7 @@ Public Class Form1
 
     Private Sub option3_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles option3.CheckedChanged
         PictureBox1.SizeMode = PictureBoxSizeMode.CenterImage
-        PictureBox1.Image = Image.FromFile(curdir & "\b60.jpg")
+        PictureBox1.Image = Image.FromFile(curdir & "/b60.jpg")
         Text1.Text = "CenterImage"
         Refresh()
 
@@ -47,7 +47,7 @@ Public Class Form1
 
     Private Sub option4_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles option4.CheckedChanged
         PictureBox1.SizeMode = PictureBoxSizeMode.Normal
-        PictureBox1.Image = Image.FromFile(curdir & "\b60.jpg")
+        PictureBox1.Image = Image.FromFile(curdir & "/b60.jpg")
         Text1.Text = "Normal"
         Refresh()
 
@@ -58,7 +58,7 @@ Public Class Form1
 
     Private Sub option5_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles option5.CheckedChanged
         PictureBox1.SizeMode = PictureBoxSizeMode.Zoom
-        PictureBox1.Image = Image.FromFile(curdir & "\b60.jpg")
+        PictureBox1.Image = Image.FromFile(curdir & "/b60.jpg")
         Text1.Text = "Zoom"
         Refresh()
 

@@ -7,7 +7,7 @@ Public Class Form2
 
 
         RichTextBox1.Visible = False
-        RichTextBox1.Text = System.IO.File.ReadAllText(curdir & "\picturbox.rtf", System.Text.Encoding.UTF8)
+        RichTextBox1.Text = System.IO.File.ReadAllText(curdir & "/picturbox.rtf", System.Text.Encoding.UTF8)
 
         Select Case wahl
             Case 0
