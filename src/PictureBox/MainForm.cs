@@ -101,13 +101,14 @@ namespace PictureBox
         {
             if(OpenBoxDialog.ShowDialog() == DialogResult.OK)
             {
-                // The archive is Base64 text; it is decoded back to zip bytes in place, so the
-                // chosen file stays raw zip until re-encoded below or on the decline path.
-                File.WriteAllBytes(OpenBoxDialog.FileName, Convert.FromBase64String(File.ReadAllText(OpenBoxDialog.FileName)));
+                // The archive is Base64 text; it is decoded to zip bytes in memory, so the
+                // chosen file stays as it was.
+                byte[] Archive = Convert.FromBase64String(File.ReadAllText(OpenBoxDialog.FileName));
 
                 try
                 {
-                    ZipFile.ExtractToDirectory(OpenBoxDialog.FileName, PictureBase);
+                    new ZipArchive(new MemoryStream(Archive)).ExtractToDirectory(PictureBase);
+                    GetFileList();
                 }
                 catch (IOException)
                 {
@@ -123,7 +124,7 @@ namespace PictureBox
                         {
                             Directory.Delete(temp, true);
                         }
-                        ZipFile.ExtractToDirectory(OpenBoxDialog.FileName, temp);
+                        new ZipArchive(new MemoryStream(Archive)).ExtractToDirectory(temp);
 
                         // Only top-level files are copied with overwrite; entries in subfolders of
                         // the archive are not copied into the collection.
@@ -136,9 +137,6 @@ namespace PictureBox
                     }
                     else
                     {
-                        // Declining the overwrite re-encodes the file to Base64, restoring the
-                        // archive to how it was opened.
-                        File.WriteAllText(OpenBoxDialog.FileName, Convert.ToBase64String(File.ReadAllBytes(OpenBoxDialog.FileName)));
                         MessageBox.Show("파일 로딩에 실패하였습니다.");
                     }
                 }
@@ -209,20 +207,18 @@ namespace PictureBox
         public void GetFileList()
         {
             PictureListBox.Items.Clear();
-            // The list holds file names only, although all subdirectories are searched; other
-            // handlers rebuild paths as PictureBase plus name, so files in subfolders are looked
-            // up at the wrong path.
+            // The list holds paths relative to PictureBase, since all subdirectories are searched
+            // and other handlers rebuild paths as PictureBase plus the listed name.
             foreach (string FileName in Directory.GetFiles(PictureBase, "*.*", SearchOption.AllDirectories))
             {
-                PictureListBox.Items.Add(Path.GetFileName(FileName));
+                PictureListBox.Items.Add(FileName.Substring(PictureBase.Length + 1));
             }
         }
 
         public void Log_Write(string ExceptionMessage)
         {
             DateTime Now = DateTime.Now;
-            // Entries carry no trailing newline, so consecutive entries run together in Log.txt.
-            File.AppendAllText("Log.txt", string.Format("RunTime Error\nDate : {0}\nError : {1}", Now, ExceptionMessage));
+            File.AppendAllText("Log.txt", string.Format("RunTime Error\nDate : {0}\nError : {1}\n", Now, ExceptionMessage));
         }
 
         public void GCRun()
