@@ -69,8 +69,7 @@ namespace PictureBox.Tests
         private void Click(string name, params string[][] answers)
         {
             foreach (string[] answer in answers) dialogs.Press(answer[0], answer.Length > 1 ? answer[1] : null);
-            Control control = form.Controls.Find(name, true).Single();
-            typeof(Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(control, new object[] { EventArgs.Empty });
+            typeof(Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(Find<Control>(name), new object[] { EventArgs.Empty });
             Application.DoEvents();
         }
 
