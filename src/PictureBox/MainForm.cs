@@ -34,10 +34,11 @@ namespace PictureBox
         {
             try
             {
+                PictureLocate = PathTextBox.Text;
                 string FileName = Path.GetFileName(PictureLocate);
                 // File.Copy without overwrite throws IOException when the name already exists,
-                // shown as a duplicate; an empty PictureLocate throws ArgumentException, shown as
-                // no image chosen.
+                // shown as a duplicate (other I/O errors are unknown); an empty PictureLocate
+                // throws ArgumentException, shown as no image chosen.
                 File.Copy(PictureLocate, PictureBase + "/" + FileName);
                 MessageBox.Show("불러오기에 성공하였습니다!");
                 GetFileList();
@@ -51,7 +52,7 @@ namespace PictureBox
             {
                 MessageBox.Show("이미지가 선택되지 않았습니다.");
             }
-            catch (IOException)
+            catch (IOException) when (File.Exists(PictureBase + "/" + Path.GetFileName(PictureLocate)))
             {
                 MessageBox.Show("파일이 중복됩니다.");
             }
@@ -126,11 +127,12 @@ namespace PictureBox
                         }
                         new ZipArchive(new MemoryStream(Archive)).ExtractToDirectory(temp);
 
-                        // Only top-level files are copied with overwrite; entries in subfolders of
-                        // the archive are not copied into the collection.
-                        foreach (string FileName in Directory.GetFiles(temp))
+                        // Every file is copied with overwrite, those in subfolders to the same subfolder.
+                        foreach (string FileName in Directory.GetFiles(temp, "*.*", SearchOption.AllDirectories))
                         {
-                            File.Copy(FileName, Path.Combine(PictureBase, Path.GetFileName(FileName)),true);
+                            string Target = Path.Combine(PictureBase, FileName.Substring(temp.Length + 1));
+                            Directory.CreateDirectory(Path.GetDirectoryName(Target));
+                            File.Copy(FileName, Target, true);
                         }
                         Directory.Delete(temp, true);
                         GetFileList();
@@ -165,13 +167,9 @@ namespace PictureBox
                         File.Delete(SaveBoxDialog.FileName);
                         ZipFile.CreateFromDirectory(PictureBase, SaveBoxDialog.FileName);
                     }
-                    finally
-                    {
-                        // Runs even when both zip attempts throw, turning whatever file is at that
-                        // path into Base64 text; the saved archive is Base64 of zip bytes, which
-                        // the load handler reverses.
-                        File.WriteAllText(SaveBoxDialog.FileName, Convert.ToBase64String(File.ReadAllBytes(SaveBoxDialog.FileName)));
-                    }
+                    // Reached only when a zip was built; the saved archive is Base64 of zip bytes,
+                    // which the load handler reverses.
+                    File.WriteAllText(SaveBoxDialog.FileName, Convert.ToBase64String(File.ReadAllBytes(SaveBoxDialog.FileName)));
                     
                 }
             }
@@ -200,8 +198,19 @@ namespace PictureBox
             if (PictureListBox.SelectedItem == null) return;
             string Select = PictureListBox.SelectedItem.ToString();
             // Image.FromFile keeps the file open while the image lives, which is why deletion
-            // first releases the displayed image.
-            this.PictureBox.Image = Image.FromFile(PictureBase + "/" + Select);
+            // first releases the displayed image, and a picture is disposed once another replaces it.
+            Image Previous = this.PictureBox.Image;
+            try
+            {
+                this.PictureBox.Image = Image.FromFile(PictureBase + "/" + Select);
+            }
+            catch (OutOfMemoryException)
+            {
+                // Image.FromFile throws this for a file that is not a picture.
+                this.PictureBox.Image = null;
+                MessageBox.Show("불러오기에 실패하였습니다.");
+            }
+            Previous?.Dispose();
         }
 
         public void GetFileList()

@@ -145,13 +145,17 @@ namespace PictureBox.Tests
         {
             MakePicture(Path.Combine(pictures, "a.png"), Color.Red, 40);
             MakePicture(Path.Combine(pictures, "sub", "c.png"), Color.Green, 60);
+            File.WriteAllText(Path.Combine(pictures, "notes.txt"), "not a picture");
             Start();
             ListBox list = Find<ListBox>("PictureListBox");
-            Assert.Equal(new[] { "a.png", "sub/c.png" }, Listed().OrderBy(n => n));
+            Assert.Equal(new[] { "a.png", "notes.txt", "sub/c.png" }, Listed().OrderBy(n => n));
             list.SelectedItem = "sub/c.png";
             Assert.Equal(60, Find<System.Windows.Forms.PictureBox>("PictureBox").Image.Width);
             list.SelectedItem = "a.png";
             Assert.Equal(40, Find<System.Windows.Forms.PictureBox>("PictureBox").Image.Width);
+            list.SelectedItem = "notes.txt";
+            Assert.Equal(new[] { "불러오기에 실패하였습니다." }, dialogs.Messages);
+            Assert.Null(Find<System.Windows.Forms.PictureBox>("PictureBox").Image);
         }
 
         [Fact]
@@ -183,6 +187,13 @@ namespace PictureBox.Tests
             Assert.Equal(DockStyle.Fill, box.Dock);
             Assert.Equal(PictureBoxSizeMode.Zoom, box.SizeMode);
             Assert.Equal(50, box.Image.Width);
+
+            File.WriteAllText(Path.Combine(pictures, "notes.txt"), "not a picture");
+            form.GetFileList();
+            Find<ListBox>("PictureListBox").SelectedItem = "notes.txt";
+            Click("FullScreenBox");
+            Assert.Equal(new[] { "선택된 이미지가 없습니다.", "불러오기에 실패하였습니다.", "불러오기에 실패하였습니다." }, dialogs.Messages);
+            Assert.Single(dialogs.Windows);
         }
 
         [Fact]
@@ -219,10 +230,12 @@ namespace PictureBox.Tests
         public void LoadArchiveWithClashAsksToOverwrite()
         {
             string picture = MakePicture(Path.Combine(pictures, "a.png"), Color.Red, 40);
+            string inFolder = MakePicture(Path.Combine(pictures, "sub", "c.png"), Color.Green);
             Start();
             string archive = SaveArchive("box.ikz");
             string saved = File.ReadAllText(archive);
             MakePicture(picture, Color.Blue, 70);
+            File.Delete(inFolder);
 
             Click("LockLoadButton", new[] { "Open", archive }, new[] { "No" });
             Assert.Equal(new[] { "이미 파일이 있습니다 덮어씌우시겠습니까?", "파일 로딩에 실패하였습니다." }, dialogs.Messages);
@@ -231,6 +244,7 @@ namespace PictureBox.Tests
 
             Click("LockLoadButton", new[] { "Open", archive }, new[] { "Yes" });
             Assert.Equal(40, Image.FromStream(new MemoryStream(File.ReadAllBytes(picture))).Width);
+            Assert.True(File.Exists(inFolder));
             Assert.Equal(saved, File.ReadAllText(archive));
             Directory.CreateDirectory(Path.Combine(root, "temp"));
             form.Close();
