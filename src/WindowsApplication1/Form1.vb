@@ -21,6 +21,7 @@ Public Class Form1
     ''' </summary>
     Private Sub option1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles option1.CheckedChanged
         PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
+        PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(curdir & "/b60.jpg")
         Text1.Text = "StrechImage"
         wahl = 1
@@ -29,6 +30,7 @@ Public Class Form1
     Private Sub option2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles option2.CheckedChanged
 
         PictureBox1.SizeMode = PictureBoxSizeMode.AutoSize
+        PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(curdir & "/b60.jpg")
         Text1.Text = "AutoSize"
         Refresh()
@@ -38,6 +40,7 @@ Public Class Form1
 
     Private Sub option3_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles option3.CheckedChanged
         PictureBox1.SizeMode = PictureBoxSizeMode.CenterImage
+        PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(curdir & "/b60.jpg")
         Text1.Text = "CenterImage"
         Refresh()
@@ -47,6 +50,7 @@ Public Class Form1
 
     Private Sub option4_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles option4.CheckedChanged
         PictureBox1.SizeMode = PictureBoxSizeMode.Normal
+        PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(curdir & "/b60.jpg")
         Text1.Text = "Normal"
         Refresh()
@@ -58,6 +62,7 @@ Public Class Form1
 
     Private Sub option5_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles option5.CheckedChanged
         PictureBox1.SizeMode = PictureBoxSizeMode.Zoom
+        PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile(curdir & "/b60.jpg")
         Text1.Text = "Zoom"
         Refresh()

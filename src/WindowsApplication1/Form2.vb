@@ -24,7 +24,7 @@ Public Class Form2
             Case 4
                 RichTextBox2.Text = Mid(RichTextBox1.Text, 1, 540) + Mid(RichTextBox1.Text, 1505, 320) + Mid(RichTextBox1.Text, 2141, 500)
             Case 5
-                RichTextBox2.Text = Mid(RichTextBox1.Text, 1, 540) + Mid(RichTextBox1.Text, 1825, 320) + Mid(RichTextBox1.Text, 2141, 500)
+                RichTextBox2.Text = Mid(RichTextBox1.Text, 1, 540) + Mid(RichTextBox1.Text, 1825, 316) + Mid(RichTextBox1.Text, 2141, 500)
 
         End Select
 
@@ -36,6 +36,8 @@ Public Class Form2
     Private Sub richTextBox2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RichTextBox2.LostFocus
         wahl = 0
 
+        ' Mono may send LostFocus again while Close disposes RichTextBox2, so it is handled once.
+        RemoveHandler RichTextBox2.LostFocus, AddressOf richTextBox2_LostFocus
         Close()
     End Sub
 

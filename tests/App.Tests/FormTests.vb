@@ -96,5 +96,12 @@ Public Class FormTests
         LeaveCode(code)
         Assert.True(code.IsDisposed)
         Assert.Equal(0, CInt(Module1.wahl))
+
+        ' Closed as by its close button, while RichTextBox2 has the focus.
+        code = OpenCode()
+        code.RichTextBox2.Focus()
+        Application.DoEvents()
+        code.Close()
+        Assert.True(code.IsDisposed)
     End Sub
 End Class
