@@ -93,7 +93,7 @@ namespace PictureBox
             this.PictureListBox.Name = "PictureListBox";
             this.PictureListBox.Size = new System.Drawing.Size(211, 319);
             this.PictureListBox.TabIndex = 4;
-            this.PictureListBox.SelectedIndexChanged += new System.EventHandler(this.PictureBoxList_Changed);
+            this.PictureListBox.SelectedIndexChanged += new System.EventHandler(this.PictureListBox_SelectedIndexChanged);
             // 
             // PictureBox
             // 
@@ -117,7 +117,7 @@ namespace PictureBox
             this.FullScreenBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage;
             this.FullScreenBox.TabIndex = 6;
             this.FullScreenBox.TabStop = false;
-            this.FullScreenBox.Click += new System.EventHandler(this.FullScrennBox_Click);
+            this.FullScreenBox.Click += new System.EventHandler(this.FullScreenBox_Click);
             // 
             // LockLoadButton
             // 

@@ -82,7 +82,7 @@ namespace PictureBox
             }
         }
 
-        private void FullScrennBox_Click(object sender, EventArgs e)
+        private void FullScreenBox_Click(object sender, EventArgs e)
         {
             if (PictureListBox.SelectedIndex < 0)
             {
@@ -193,7 +193,7 @@ namespace PictureBox
             }
         }
 
-        private void PictureBoxList_Changed(object sender, EventArgs e)
+        private void PictureListBox_SelectedIndexChanged(object sender, EventArgs e)
         {
             if (PictureListBox.SelectedItem == null) return;
             string Select = PictureListBox.SelectedItem.ToString();
