@@ -93,8 +93,7 @@ namespace PictureBox
                 // Passed through a static field because ImageForm is created without arguments.
                 ImageFormPath = string.Format("{0}/{1}", PictureBase, PictureListBox.SelectedItem);
 
-                Form form = new ImageForm();
-                form.ShowDialog();
+                new ImageForm().ShowDialog();
             }
         }
 
@@ -226,8 +225,7 @@ namespace PictureBox
 
         public void Log_Write(string ExceptionMessage)
         {
-            DateTime Now = DateTime.Now;
-            File.AppendAllText("Log.txt", string.Format("RunTime Error\nDate : {0}\nError : {1}\n", Now, ExceptionMessage));
+            File.AppendAllText("Log.txt", string.Format("RunTime Error\nDate : {0}\nError : {1}\n", DateTime.Now, ExceptionMessage));
         }
 
         public void GCRun()
